@@ -53,6 +53,12 @@ Public Class INIFileHandler
         End Get
     End Property
 
+    Default Public ReadOnly Property Item(ByVal name As String) As Section
+        Get
+            Return Sections(name)
+        End Get
+    End Property
+
     ''' <summary>
     ''' An out-of-range index throws inside the collection; that is caught and an empty section
     ''' is returned instead.
@@ -278,6 +284,12 @@ Public Class Section
             Else
                 Return ""
             End If
+        End Get
+    End Property
+
+    Default Public ReadOnly Property Item(ByVal name As String) As String
+        Get
+            Return Settings(name)
         End Get
     End Property
 
