@@ -98,13 +98,13 @@ Public Class TestCode
 
     ''' <summary>
     ''' Writes lookup.ini beside the program; its Fichero setting points to the file Crea_PLUS
-    ''' writes, and the two names differ only in case.
+    ''' writes, under the same name.
     ''' </summary>
     Sub Crea_LOOKUP()
 
         ' GRABAR UN LOOKUP ------------------------------------------------
         Dim objINIFile As New INIFileHandler
-        Dim FICH As String = Me.MiPathPrograma + "\PLUS.txt"
+        Dim FICH As String = Me.MiPathPrograma + "\PLUS.TXT"
 
         objINIFile.Sections.AddSection("General")
         objINIFile.Sections.AddSetting("Fichero", FICH)
