@@ -87,6 +87,7 @@ Public Class frmMain
     ''' Any non-empty path enables export.
     ''' </summary>
     Private Sub ExpTextBoxFile_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExpTextBoxFile.TextChanged
+        miExport.Fichero = Me.ExpTextBoxFile.Text
         If Me.ExpTextBoxFile.Text > "" Then
             Me.ExpButComenzarExportacion.Enabled = True
         Else
