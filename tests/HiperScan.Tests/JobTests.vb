@@ -8,10 +8,15 @@ Public Class JobTests
         Raise(f, "AcercaDeNormal_DoubleClick", f.AcercaDeNormal)
     End Sub
 
-    Private Shared Sub Confirm(f As frmMain, code As String)
-        f.TabControl1.SelectedIndex = 0
+    ''' <summary>A code typed in the first panel and left, which runs its lookup.</summary>
+    Private Shared Sub TypeCode(f As frmMain, code As String)
         f.InpTextBox1.Text = code
         Raise(f, "InpTextBox1_Validated", f.InpTextBox1)
+    End Sub
+
+    Private Shared Sub Confirm(f As frmMain, code As String)
+        f.TabControl1.SelectedIndex = 0
+        TypeCode(f, code)
         f.InpButConfirmarRegistro.PerformClick()
     End Sub
 
@@ -67,8 +72,7 @@ Public Class JobTests
     Sub LookUp_FillsTheReadOnlyPanelsFromTheGrid()
         SampleFiles()
         Dim f As frmMain = Open()
-        f.InpTextBox1.Text = "1003"
-        Raise(f, "InpTextBox1_Validated", f.InpTextBox1)
+        TypeCode(f, "1003")
         Assert.Equal({"1003", "Desc 3", "93.9", "13"}, {f.InpTextBox1.Text, f.InpTextBox2.Text, f.InpTextBox3.Text, f.InpTextBox4.Text})
     End Sub
 
@@ -76,10 +80,9 @@ Public Class JobTests
     Sub LookUp_MissWarnsClearsTheBoxesAndBlocksTheQuantity()
         SampleFiles()
         Dim f As frmMain = Open()
-        f.InpTextBox1.Text = "555"
         f.InpTextBox2.Text = "old"
         AnswerModals(DialogResult.OK)
-        Raise(f, "InpTextBox1_Validated", f.InpTextBox1)
+        TypeCode(f, "555")
         Assert.Equal("ATENCIÓN", Answered.Text)
         Assert.Equal("", f.InpTextBox1.Text & f.InpTextBox2.Text)
         f.inpTextNumeric.Focus()
@@ -139,8 +142,7 @@ Public Class JobTests
     Sub Cancel_ClearsTheBoxesAndResetsTheQuantity()
         SampleFiles()
         Dim f As frmMain = Open()
-        f.InpTextBox1.Text = "1003"
-        Raise(f, "InpTextBox1_Validated", f.InpTextBox1)
+        TypeCode(f, "1003")
         f.inpTextNumeric.Text = "7"
         f.InpButCancelarRegistro.PerformClick()
         Assert.Equal("", f.InpTextBox1.Text & f.InpTextBox2.Text & f.InpTextBox3.Text & f.InpTextBox4.Text)
