@@ -101,12 +101,12 @@ Public Class INIFileHandler
             objStreamReader = Nothing
             'loop over all the lines read
             Dim intLine As Integer
-            ' Lines before the first section header are skipped. The ';' and '[' tests are
-            ' made on the untrimmed line, so "[General]" gives the name "General" by dropping
-            ' its first and last character.
+            ' Lines before the first section header are skipped. The ';' test is made on the
+            ' trimmed line and the '[' test on the untrimmed one, so "[General]" gives the name
+            ' "General" by dropping its first and last character.
             For intLine = 0 To arylines.Length - 1
                 'trim the line
-                If arylines(intLine).Trim().Length > 0 AndAlso arylines(intLine).StartsWith(";") = False Then
+                If arylines(intLine).Trim().Length > 0 AndAlso arylines(intLine).Trim().StartsWith(";") = False Then
                     'blank lines and ones prepended with a ';' are ignored (comments)
                     If arylines(intLine).ToUpper().StartsWith("[") = True Then
                         'found a section
@@ -118,8 +118,8 @@ Public Class INIFileHandler
                         'found a setting
                         arySetting = Split(arylines(intLine), "=", 2)
                         ' Split is limited to 2 parts, so "a=b=c" gives key "a" and value
-                        ' "b=c". A line without '=' has no second part, which ends the whole
-                        ' read with False.
+                        ' "b=c". A line without '=' has no second part and is skipped.
+                        If arySetting.Length < 2 Then Continue For
                         strKey = arySetting(0).ToString().Trim()
                         strValue = arySetting(1).ToString().Trim()
                         ' A key repeated within a section is merged by the collection, so

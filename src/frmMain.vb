@@ -204,6 +204,7 @@ Public Class frmMain
                     ' the line reached.
                     miLookUp_RowsCount += 1
                 Loop Until sr.EndOfStream
+                sr.Close()
             End If
 
             miGridLookUp.DataSource = gridTable
@@ -854,27 +855,27 @@ Public Class frmMain
     ''' quantity 3, the result is "8412345;Tornillo;3".
     ''' </summary>
     Sub GrabarRegistro()
-        Dim miLinea As String = ""
+        ' Nothing until a marked panel is added, so an empty text box still adds its field.
+        Dim miLinea As String = Nothing
         If miPanel(1).GrabarEnFicheroDeSalida = "1" Then
             miLinea = miLinea & Me.InpTextBox1.Text
         End If
         If miPanel(2).GrabarEnFicheroDeSalida = "1" Then
-            ' A separator is added only once the line is non-empty, so an empty text box adds no
-            ' field.
-            If miLinea > "" Then miLinea = miLinea & miExport.SeparadorCampos
+            ' A separator is added once an earlier panel is marked, even if its text box is empty.
+            If miLinea IsNot Nothing Then miLinea = miLinea & miExport.SeparadorCampos
             miLinea = miLinea & Me.InpTextBox2.Text
         End If
         If miPanel(3).GrabarEnFicheroDeSalida = "1" Then
-            If miLinea > "" Then miLinea = miLinea & miExport.SeparadorCampos
+            If miLinea IsNot Nothing Then miLinea = miLinea & miExport.SeparadorCampos
             miLinea = miLinea & Me.InpTextBox3.Text
         End If
         If miPanel(4).GrabarEnFicheroDeSalida = "1" Then
-            If miLinea > "" Then miLinea = miLinea & miExport.SeparadorCampos
+            If miLinea IsNot Nothing Then miLinea = miLinea & miExport.SeparadorCampos
             miLinea = miLinea & Me.InpTextBox4.Text
         End If
         ' A quantity alone is never recorded. If no text field contributed, the form is reset and
         ' nothing is stored.
-        If miLinea = "" Then CancelaRegistro() : Exit Sub
+        If Replace(miLinea, miExport.SeparadorCampos, "") = "" Then CancelaRegistro() : Exit Sub
 
         If miPanel(0).GrabarEnFicheroDeSalida = "1" Then
             If miLinea > "" Then miLinea = miLinea & miExport.SeparadorCampos

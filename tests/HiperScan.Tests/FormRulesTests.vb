@@ -33,7 +33,7 @@ Public Class FormRulesTests
         f.GrabarRegistro()
         Fill(f, "", "B", "C", "")
         f.GrabarRegistro()
-        Assert.Equal({"A|C|D|5", "C||1"}, f.OutListBox.Items.Cast(Of String)())
+        Assert.Equal({"A|C|D|5", "|C||1"}, f.OutListBox.Items.Cast(Of String)())
     End Sub
 
     <Fact>

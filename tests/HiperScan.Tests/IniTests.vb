@@ -32,12 +32,10 @@ Public Class IniTests
     End Sub
 
     <Fact>
-    Sub ReadFile_LineWithoutEqualsFailsAndKeepsWhatCameBefore()
-        File.WriteAllText(FileName, "[S]" & vbCrLf & "k=v" & vbCrLf & "broken" & vbCrLf & "[T]")
-        Dim ini As New INIFileHandler()
-        Assert.False(ini.ReadFile(FileName))
-        Assert.Equal("v", ini("S")("k"))
-        Assert.Equal(1, ini.Sections.Count)
+    Sub ReadFile_SkipsALineWithoutEqualsAndAnIndentedCommentAndFailsForAMissingFile()
+        Dim ini As INIFileHandler = Read("[S]", "k=v", "broken", "  ;note=1", "[T]")
+        Assert.Equal({"k"}, ini("S").Settings.AllKeys)
+        Assert.Equal(2, ini.Sections.Count)
         Assert.False(ini.ReadFile(FileName & ".missing"))
     End Sub
 

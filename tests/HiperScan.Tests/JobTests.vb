@@ -22,7 +22,7 @@ Public Class JobTests
 
     <Fact>
     Sub Start_ShowsThePanelsThatInterfaceIniNames()
-        File.WriteAllText(AppPath("interface.ini"), "[Campo 1]" & vbCrLf & "Label Nombre=Código" & vbCrLf & "Campo input=1")
+        File.WriteAllText(AppPath("interface.ini"), "[Campo 1]" & vbCrLf & "  ; código leído" & vbCrLf & "Label Nombre=Código" & vbCrLf & "Campo input=1")
         Dim f As frmMain = Open()
         Assert.Equal("HiperScan " & GetType(frmMain).Assembly.GetName().Version.ToString(), f.Text)
         Assert.Equal(6, f.TabControl1.TabPages.Count)
@@ -66,6 +66,8 @@ Public Class JobTests
                      {f.InpLabel1.Text, f.InpLabel2.Text, f.InpLabel3.Text, f.InpLabel4.Text, f.InpLabel0.Text})
         Assert.True(f.inpPanel1.Visible AndAlso f.InpPanel2.Visible AndAlso f.InpPanel3.Visible AndAlso f.InpPanel4.Visible AndAlso f.InpPanel0.Visible)
         Assert.Equal(9, CType(f.miGridLookUp.DataSource, DataTable).Rows.Count)
+        ' The product file is closed again once the grid is built.
+        File.Open(AppPath("PLUS.TXT"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
     <Fact>
