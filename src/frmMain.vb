@@ -139,11 +139,11 @@ Public Class frmMain
         End If
 
         ' The executing assembly's version is shown in the title and in the about text.
-        Dim OpenNetCF_assembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-        Dim OpenNetCF_assemblyName As System.Reflection.AssemblyName = OpenNetCF_assembly.GetName()
-        Me.Text = "HiperScan " & OpenNetCF_assemblyName.Version.ToString
+        Dim miAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
+        Dim miAssemblyName As System.Reflection.AssemblyName = miAssembly.GetName()
+        Me.Text = "HiperScan " & miAssemblyName.Version.ToString
 
-        Label2.Text = "Versión " & OpenNetCF_assemblyName.Version.ToString & "RC"
+        Label2.Text = "Versión " & miAssemblyName.Version.ToString & "RC"
 
         lblSO.Text = Environment.OSVersion.ToString
 
@@ -178,7 +178,7 @@ Public Class frmMain
     ''' </summary>
     Sub De_LookUp_a_Grid()
         Try
-            Dim custDS As System.Data.DataRow
+            Dim gridRow As System.Data.DataRow
             Dim gridTable As System.Data.DataTable = New DataTable("PLUS")
             For I As Integer = 1 To 9
                 If miLookUpCampo(I).Nombre > "" Then
@@ -192,14 +192,14 @@ Public Class frmMain
                 Do
                     Dim line2read As String = sr.ReadLine
                     columnsarray = line2read.Split(miLookUp.SeparadorCampos)
-                    custDS = gridTable.NewRow
+                    gridRow = gridTable.NewRow
                     For I As Integer = 1 To 9
                         If miLookUpCampo(I).Nombre > "" Then
                             ' ID is the zero-based position of the field within the split line.
-                            custDS(miLookUpCampo(I).Nombre) = columnsarray(miLookUpCampo(I).ID)
+                            gridRow(miLookUpCampo(I).Nombre) = columnsarray(miLookUpCampo(I).ID)
                         End If
                     Next
-                    gridTable.Rows.Add(custDS)
+                    gridTable.Rows.Add(gridRow)
                     ' Busca_PLU scans exactly this many rows, and the error message reports it as
                     ' the line reached.
                     miLookUp_RowsCount += 1
@@ -676,7 +676,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub ExpButComenzarExportacion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExpButComenzarExportacion.Click
         Try
-            Dim writefilename As System.IO.StreamWriter
+            Dim sw As System.IO.StreamWriter
             Dim miAppendFichero As Boolean = True
             Dim FicheroLastScan As String
             If System.IO.File.Exists(miExport.Fichero) Then
@@ -684,12 +684,12 @@ Public Class frmMain
                     miAppendFichero = False
                 End If
             End If
-            writefilename = New System.IO.StreamWriter(miExport.Fichero, miAppendFichero)
+            sw = New System.IO.StreamWriter(miExport.Fichero, miAppendFichero)
 
             For I As Integer = 0 To OutListBox.Items.Count - 1
-                writefilename.WriteLine(OutListBox.Items(I).ToString)
+                sw.WriteLine(OutListBox.Items(I).ToString)
             Next
-            writefilename.Close()
+            sw.Close()
             FicheroLastScan = MiPathPrograma & "\LastScan.log"
             ' The recovery log is removed only after a complete write, so the next start offers
             ' nothing to recover. If the write throws, the Catch runs first and the log survives.
@@ -716,7 +716,7 @@ Public Class frmMain
         Me.inpTextNumeric.Text = Me.InpNumericUpDown.Value.ToString
     End Sub
 
-    Private Sub inpTextNumeric1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inpTextNumeric.GotFocus
+    Private Sub inpTextNumeric_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles inpTextNumeric.GotFocus
         ' Set only by a failed lookup and cleared by the next non-empty search.
         If miNoRegistroNoContinuar = True Then
             Me.InpTextBox1.Focus()
@@ -762,12 +762,12 @@ Public Class frmMain
         Try
             OutListBox.Items.Remove(OutListBox.SelectedItem)
             Dim FicheroLastScan As String = MiPathPrograma & "\LastScan.log"
-            Dim writefilename As System.IO.StreamWriter
-            writefilename = New System.IO.StreamWriter(FicheroLastScan, False)
+            Dim sw As System.IO.StreamWriter
+            sw = New System.IO.StreamWriter(FicheroLastScan, False)
             For I As Integer = 0 To OutListBox.Items.Count - 1
-                writefilename.WriteLine(OutListBox.Items(I).ToString)
+                sw.WriteLine(OutListBox.Items(I).ToString)
             Next
-            writefilename.Close()
+            sw.Close()
             OutUltReg_label3.Text = "Total Registros: " & OutListBox.Items.Count
         Catch ex As Exception
             MsgBox("Error en OutButBorrarList " & ex.Message)
@@ -837,12 +837,12 @@ Public Class frmMain
     ''' confirmed record is on disk before the next one is entered.
     ''' </summary>
     Sub LastScan_Grabar(ByVal LineaActual As String)
-        Dim writefilename As System.IO.StreamWriter
+        Dim sw As System.IO.StreamWriter
         Try
             Dim FicheroLastScan As String = MiPathPrograma & "\LastScan.log"
-            writefilename = New System.IO.StreamWriter(FicheroLastScan, True)
-            writefilename.WriteLine(LineaActual)
-            writefilename.Close()
+            sw = New System.IO.StreamWriter(FicheroLastScan, True)
+            sw.WriteLine(LineaActual)
+            sw.Close()
         Catch ex As Exception
             MsgBox("Error en LastScan_Grabar " & ex.Message)
         End Try
