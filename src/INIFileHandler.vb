@@ -108,7 +108,7 @@ Public Class INIFileHandler
                 'trim the line
                 If arylines(intLine).Trim().Length > 0 AndAlso arylines(intLine).Trim().StartsWith(";") = False Then
                     'blank lines and ones prepended with a ';' are ignored (comments)
-                    If arylines(intLine).ToUpper().StartsWith("[") = True Then
+                    If arylines(intLine).StartsWith("[") = True Then
                         'found a section
                         strSectionName = arylines(intLine).Substring(1, arylines(intLine).Length - 2)
                         ' A repeated section name adds a second entry; lookup by name returns
@@ -120,8 +120,8 @@ Public Class INIFileHandler
                         ' Split is limited to 2 parts, so "a=b=c" gives key "a" and value
                         ' "b=c". A line without '=' has no second part and is skipped.
                         If arySetting.Length < 2 Then Continue For
-                        strKey = arySetting(0).ToString().Trim()
-                        strValue = arySetting(1).ToString().Trim()
+                        strKey = arySetting(0).Trim()
+                        strValue = arySetting(1).Trim()
                         ' A key repeated within a section is merged by the collection, so
                         ' reading it returns its values joined by commas, e.g. "1,2".
                         m_sections.AddSetting(strKey, strValue)
@@ -224,15 +224,13 @@ Public Class Sections
     ''' </summary>
     Default Public ReadOnly Property Section(ByVal name As String) As Section
         Get
-            Dim objSection As Section = CType(Me.BaseGet(name), Section)
-            Return objSection
+            Return CType(Me.BaseGet(name), Section)
         End Get
     End Property
 
     Default Public ReadOnly Property Section(ByVal index As Integer) As Section
         Get
-            Dim objSection As Section = CType(Me.BaseGet(index), Section)
-            Return objSection
+            Return CType(Me.BaseGet(index), Section)
         End Get
     End Property
 End Class

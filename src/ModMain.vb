@@ -3,10 +3,8 @@ Imports System.Reflection
 Module ModMain
 
     Public Function MiGetApplicationDirectory() As String
-        Dim sfValue As String = ""
         ' The folder of the file that holds this assembly, taken from its first module.
-        sfValue = Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
-        Return sfValue
+        Return Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
     End Function
 
     Public Function miEntero(ByVal sValor As String) As Integer
@@ -14,8 +12,7 @@ Module ModMain
         Try
             ' Empty, non-numeric or out-of-range text returns 0, so 0 also signals failure;
             ' fractional text is rounded.
-            Dim i As Integer = CType(sValor, Integer) 'Se pilla el error si no puede convertirlo en numero..
-            Return i
+            Return CType(sValor, Integer) 'Se pilla el error si no puede convertirlo en numero..
         Catch ex As Exception
             Return 0
         End Try

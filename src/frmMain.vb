@@ -76,7 +76,7 @@ Public Class frmMain
         With SaveFileDialog1
             .ShowDialog()
             If .FileName > "" Then
-                Me.ExpTextBoxFile.Text = .FileName.ToString
+                Me.ExpTextBoxFile.Text = .FileName
                 miExport.Fichero = Me.ExpTextBoxFile.Text
             End If
         End With
@@ -117,7 +117,7 @@ Public Class frmMain
         ' Only Windows CE 5.0 gets this restyle: white backgrounds, black button text, and
         ' PictureBox1 showing PictureBox2's image. Every other platform keeps the designer
         ' colours.
-        If OSVersion.Platform = PlatformID.WinCE AndAlso OSVersion.Version.Major = 5 And OSVersion.Version.Minor = CByte(0) Then
+        If OSVersion.Platform = PlatformID.WinCE AndAlso OSVersion.Version.Major = 5 And OSVersion.Version.Minor = 0 Then
             Me.AutoScroll = False
             Me.BackColor = Color.White
             TabPage_Intro.BackColor = Color.White
@@ -723,7 +723,6 @@ Public Class frmMain
         Else
             Me.inpTextNumeric.SelectAll()
         End If
-        Exit Sub
     End Sub
 
     ''' <summary>
